@@ -134,7 +134,7 @@ Public Class AuthenticationService
 
     ''' <summary>The live session of a token, of the given kind unless that is Nothing.</summary>
     Private Function Live(token As String, kind As String) As Session
-        If token Is Nothing Then Throw New ArgumentException("Missing OTAuthentication header")
+        If token Is Nothing Then Throw New ArgumentException("Missing token: no OTAuthentication header or token parameter was sent")
         Dim session As Session = Nothing
         SyncLock sessions
             sessions.TryGetValue(token, session)
