@@ -62,8 +62,8 @@ Public Class AuthenticationService
         Try
             Dim envelope = XDocument.Load(context.Request.InputStream).Root
             Dim operation = envelope.Element(Soap + "Body").Elements().First()
-            Dim header = envelope.Descendants().FirstOrDefault(Function(e) e.Name.LocalName = "AuthenticationToken" AndAlso e.Parent.Name.LocalName = "OTAuthentication")
-            Dim headerToken = If(header Is Nothing, Nothing, header.Value)
+            Dim tokenElement = envelope.Descendants().FirstOrDefault(Function(e) e.Name.LocalName = "AuthenticationToken" AndAlso e.Parent.Name.LocalName = "OTAuthentication")
+            Dim headerToken = If(tokenElement Is Nothing, Nothing, tokenElement.Value)
             Dim param = Function(name As String) CStr(operation.Elements().FirstOrDefault(Function(e) e.Name.LocalName = name))
             Dim result As Object = Nothing
             Dim ns = operation.Name.Namespace
@@ -94,13 +94,10 @@ Public Class AuthenticationService
                     Throw New ArgumentException("Unknown operation " & operation.Name.LocalName)
             End Select
             Dim resultElement As New XElement(ns + (operation.Name.LocalName & "Result"), If(result, New XAttribute(Xsi + "nil", "true")))
-            reply = New XElement(Soap + "Body", New XElement(ns + (operation.Name.LocalName & "Response"), resultElement))
-            If headerToken IsNot Nothing Then
-                reply = New XElement(Soap + "Envelope", New XElement(Soap + "Header",
-                    New XElement(ns + "OTAuthentication", New XElement(ns + "AuthenticationToken", headerToken))), reply)
-            Else
-                reply = New XElement(Soap + "Envelope", reply)
-            End If
+            Dim header = If(headerToken Is Nothing, Nothing, New XElement(Soap + "Header",
+                New XElement(ns + "OTAuthentication", New XElement(ns + "AuthenticationToken", headerToken))))
+            reply = New XElement(Soap + "Envelope", header,
+                New XElement(Soap + "Body", New XElement(ns + (operation.Name.LocalName & "Response"), resultElement)))
         Catch ex As Exception
             context.Response.StatusCode = 500
             reply = New XElement(Soap + "Envelope", New XElement(Soap + "Body", New XElement(Soap + "Fault",
