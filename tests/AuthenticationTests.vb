@@ -3,14 +3,13 @@
 Public Class AuthenticationTests
     Implements IDisposable
 
-    Private ReadOnly url As String
     Private ReadOnly service As Stubs.AuthenticationService
     Private ReadOnly client As New Authentication()
 
     Public Sub New()
         Dim accountsFile = Path.GetTempFileName()
         File.WriteAllLines(accountsFile, {"user carol secret1", "user dave secret2", "application indexer appsecret"})
-        url = "http://127.0.0.1:" & FreePort() & "/services/Authentication/"
+        Dim url = "http://127.0.0.1:" & FreePort() & "/services/Authentication/"
         service = New Stubs.AuthenticationService(url, accountsFile)
         service.Start()
         client.Url = url
